@@ -217,6 +217,7 @@ Partial Friend Class frmCfgSrv
                 .GrowthType = FileGrowthType.Percent
             End With
             VpvFileGroup.Files.Add(VpvDatFileLoc)
+            VpvDatabase.FileGroups.Add(VpvFileGroup)
 
             VpvLogFil = IO.Path.Combine(VpvRtaPpa, VpvLogFil)
 
@@ -555,7 +556,7 @@ Errs:
 
             Call Log_Anx(ex.Message + vbCrLf + ex.StackTrace, "Err", True)
 
-            VpiMsg = String.Format("Error: {0}, {1} {2}", ex.Message, vbCrLf, ex.InnerException.Message)
+            VpiMsg = String.Format("Error: {0}, {1} {2}", ex.Message, vbCrLf, ex.InnerException?.Message)
             MsgBox(VpiMsg, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, NomAppPub)
         End Try
 
