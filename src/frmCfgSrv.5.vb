@@ -592,7 +592,7 @@ GO"
         Dim RgK As RegistryKey, DirActz As String
         Dim NomDirCln As String
         Dim DirCln As String
-        RgK = Registry.LocalMachine.OpenSubKey("Software\Evrelix\Lattice Pro\")
+        RgK = Registry.LocalMachine.OpenSubKey("Software\Evrelix\Lattice Pro\", True)
 
         DirActz = My.Application.Info.DirectoryPath
         ' Any error jumps to the message box, and the remaining steps are skipped.
@@ -601,15 +601,15 @@ GO"
         RgK.SetValue("LSTCOMP", "GEDSM_DMSmf.dll,GEDAD_DMAdm.dll,GEBSM_BOSmf.dll,GEBAD_BOAdm.dll,GEAVT_Vta.dll,GEAIN_Ivn.dll,GEACN_Ctb.dll,GEACM_Cmp.dll,GEAAD_AdmR.dll,GEAAD_Adm.dll,Lattice.Exe,GEUC_Latis.ocx")
         RgK.SetValue("VrsSis", vspVrsSis)
         NomDirCln = IO.Path.Combine(DirActz, "Client\Fix")
-        If Directory.Exists(NomDirCln & "Old") Then Directory.Delete(NomDirCln & "Old")
+        If Directory.Exists(NomDirCln & "Old") Then Directory.Delete(NomDirCln & "Old", True)
         ' The previous Client\Fix folder becomes FixOld, replacing an earlier FixOld.
         If Directory.Exists(NomDirCln) Then Directory.Move(NomDirCln, NomDirCln & "Old")
         Directory.CreateDirectory(NomDirCln)
         DirCln = DirActz & "\Client\program files\Evrelix\Lattice Pro Client\"
-        File.Copy(DirCln & "GE*.Dll", NomDirCln)
-        File.Copy(DirCln & "GE*.Dll", NomDirCln)
-        File.Copy(DirCln & "GE*.OCX", NomDirCln)
-        File.Copy(DirCln & "*.EXE", NomDirCln)
+        For Each F In Directory.GetFiles(DirCln, "GE*.Dll") : File.Copy(F, Path.Combine(NomDirCln, Path.GetFileName(F)), True) : Next
+        For Each F In Directory.GetFiles(DirCln, "GE*.Dll") : File.Copy(F, Path.Combine(NomDirCln, Path.GetFileName(F)), True) : Next
+        For Each F In Directory.GetFiles(DirCln, "GE*.OCX") : File.Copy(F, Path.Combine(NomDirCln, Path.GetFileName(F)), True) : Next
+        For Each F In Directory.GetFiles(DirCln, "*.EXE") : File.Copy(F, Path.Combine(NomDirCln, Path.GetFileName(F)), True) : Next
         If File.Exists(NomDirCln & "\GE_VerInfoActz.EXE") Then
             Shell(NomDirCln & "\GE_VerInfoActz.EXE", AppWinStyle.MinimizedFocus)
         End If
