@@ -2,26 +2,29 @@
 ' to be had here: only the twips/pixels members that frmCfgSrv calls, with the screen's resolution.
 Namespace Microsoft.VisualBasic.Compatibility.VB6
     Public Module Support
-        Private Function Dpi(ByVal Hrz As Boolean) As Single
+        ''' <summary>The screen's resolution, read once.</summary>
+        Private ReadOnly Dpis As System.Drawing.SizeF = Dpi_Obt()
+
+        Private Function Dpi_Obt() As System.Drawing.SizeF
             Using G As System.Drawing.Graphics = System.Drawing.Graphics.FromHwnd(IntPtr.Zero)
-                Return If(Hrz, G.DpiX, G.DpiY)
+                Return New System.Drawing.SizeF(G.DpiX, G.DpiY)
             End Using
         End Function
 
         Public Function TwipsToPixelsX(ByVal X As Double) As Single
-            Return CSng(X * Dpi(True) / 1440)
+            Return CSng(X * Dpis.Width / 1440)
         End Function
 
         Public Function TwipsToPixelsY(ByVal Y As Double) As Single
-            Return CSng(Y * Dpi(False) / 1440)
+            Return CSng(Y * Dpis.Height / 1440)
         End Function
 
         Public Function PixelsToTwipsX(ByVal X As Double) As Single
-            Return CSng(X * 1440 / Dpi(True))
+            Return CSng(X * 1440 / Dpis.Width)
         End Function
 
         Public Function PixelsToTwipsY(ByVal Y As Double) As Single
-            Return CSng(Y * 1440 / Dpi(False))
+            Return CSng(Y * 1440 / Dpis.Height)
         End Function
     End Module
 End Namespace
