@@ -7,13 +7,18 @@ Namespace Global.GE_Encryt
     ''' written as upper-case hex, so it never holds the letters of a script's batch separator.
     ''' </summary>
     Public Class clsEncrypt
-        Private Shared ReadOnly Sal As Byte() = Encoding.ASCII.GetBytes("CfgSrv.GE_Encryt")
+        Private Shared ReadOnly Clv As Byte() = Clv_Obt()
+
+        ''' <summary>The program's key, derived once.</summary>
+        Private Shared Function Clv_Obt() As Byte()
+            Using Drv As New Rfc2898DeriveBytes("CfgSrv|clsEncrypt|Clave", Encoding.ASCII.GetBytes("CfgSrv.GE_Encryt"), 1000)
+                Return Drv.GetBytes(32)
+            End Using
+        End Function
 
         Private Function Aes_Crr() As Aes
             Dim Alg As Aes = Aes.Create()
-            Using Drv As New Rfc2898DeriveBytes("CfgSrv|clsEncrypt|Clave", Sal, 1000)
-                Alg.Key = Drv.GetBytes(32)
-            End Using
+            Alg.Key = Clv
             Return Alg
         End Function
 
