@@ -606,10 +606,10 @@ GO"
         If Directory.Exists(NomDirCln) Then Directory.Move(NomDirCln, NomDirCln & "Old")
         Directory.CreateDirectory(NomDirCln)
         DirCln = DirActz & "\Client\program files\Evrelix\Lattice Pro Client\"
-        For Each F In Directory.GetFiles(DirCln, "GE*.Dll") : File.Copy(F, Path.Combine(NomDirCln, Path.GetFileName(F)), True) : Next
-        For Each F In Directory.GetFiles(DirCln, "GE*.Dll") : File.Copy(F, Path.Combine(NomDirCln, Path.GetFileName(F)), True) : Next
-        For Each F In Directory.GetFiles(DirCln, "GE*.OCX") : File.Copy(F, Path.Combine(NomDirCln, Path.GetFileName(F)), True) : Next
-        For Each F In Directory.GetFiles(DirCln, "*.EXE") : File.Copy(F, Path.Combine(NomDirCln, Path.GetFileName(F)), True) : Next
+        For Each F In Directory.GetFiles(DirCln).Where(Function(N) UCase(Path.GetFileName(N)) Like "GE*.DLL") : File.Copy(F, Path.Combine(NomDirCln, Path.GetFileName(F)), True) : Next
+        For Each F In Directory.GetFiles(DirCln).Where(Function(N) UCase(Path.GetFileName(N)) Like "GE*.DLL") : File.Copy(F, Path.Combine(NomDirCln, Path.GetFileName(F)), True) : Next
+        For Each F In Directory.GetFiles(DirCln).Where(Function(N) UCase(Path.GetFileName(N)) Like "GE*.OCX") : File.Copy(F, Path.Combine(NomDirCln, Path.GetFileName(F)), True) : Next
+        For Each F In Directory.GetFiles(DirCln).Where(Function(N) UCase(Path.GetFileName(N)) Like "*.EXE") : File.Copy(F, Path.Combine(NomDirCln, Path.GetFileName(F)), True) : Next
         If File.Exists(NomDirCln & "\GE_VerInfoActz.EXE") Then
             Shell(NomDirCln & "\GE_VerInfoActz.EXE", AppWinStyle.MinimizedFocus)
         End If
