@@ -54,11 +54,11 @@ Public Class DbTests
     End Sub
 
     <Fact>
-    Public Sub J8_Conectar_ServidorQueNoResponde_MuestraError()
+    Public Sub J8_Conectar_ClaveErronea_MuestraError()
         Fx.Ui(Sub()
                   Dim F = Paso("J8NUEVA")
-                  F.txtSrvBd.Text = "127.0.0.1,1"
-                  Assert.Single(Conecta(F))
+                  F.txtPswBd.Text = "mala"
+                  Assert.Contains("Login failed for user 'sa'.", Assert.Single(Conecta(F)))
                   Assert.True(F.cmdCon.Enabled)
                   Assert.False(F.cmdCancConn.Enabled)
                   F.Close()

@@ -126,7 +126,7 @@ Public Class Fx
                End Function
     End Function
 
-    ''' <summary>The SQL Server stand-in, started on a free port of 127.0.0.1 at first use.</summary>
+    ''' <summary>The SQL Server stand-in, started on a free port of 127.0.0.1 at first use; its login is sa with the password x.</summary>
     Public Shared Function Srv() As String
         If Sql Is Nothing Then
             Dim Lsn As New TcpListener(IPAddress.Loopback, 0)
@@ -134,7 +134,7 @@ Public Class Fx
             Dim Prt As Integer = CType(Lsn.LocalEndpoint, IPEndPoint).Port
             Lsn.Stop()
             SqlSrv = "127.0.0.1," & Prt
-            Sql = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" {1} ""{2}""", Path.Combine(Dir, "SqlSrv.exe"), Prt, Path.Combine(Tmp, "Data"))) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+            Sql = Process.Start(New ProcessStartInfo("mono", String.Format("""{0}"" {1} ""{2}"" x", Path.Combine(Dir, "SqlSrv.exe"), Prt, Path.Combine(Tmp, "Data"))) With {.UseShellExecute = False, .RedirectStandardOutput = True})
             While Not Sql.StandardOutput.ReadLine().Contains("listening")
             End While
         End If

@@ -1,5 +1,5 @@
 ' SqlSrv: a plain stand-in for SQL Server, for running and testing CfgSrv on a machine without one.
-' This file: the start (port and data folder), the catalog of databases, and the TDS conversation
+' This file: the start (port, data folder and the password of its one login, sa), the catalog of databases, and the TDS conversation
 ' with each client (PRELOGIN, LOGIN7, SQL_BATCH, ATTENTION). The T-SQL itself runs in Sql.vb.
 Imports System.IO
 Imports System.Net
@@ -9,13 +9,14 @@ Imports System.Threading
 Imports Mono.Data.Sqlite
 
 Module Program
-	Public DataDir As String
+	Public DataDir As String, Pwd As String
 	''' <summary>Every batch runs under this lock, so the catalog and the SQLite files see one writer.</summary>
 	Public ReadOnly Lck As New Object
 
 	Function Main(args As String()) As Integer
 		Dim port = If(args.Length > 0, Integer.Parse(args(0)), 1433)
 		DataDir = Path.GetFullPath(If(args.Length > 1, args(1), Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data")))
+		Pwd = If(args.Length > 2, args(2), "")
 		Directory.CreateDirectory(DataDir)
 		Catalog.Load()
 		Dim lsn As New TcpListener(IPAddress.Loopback, port)
@@ -179,7 +180,18 @@ Class Session
 	End Function
 
 	Private Function Login(d As Byte()) As Boolean
-		Dim db = LoginStr(d, 68), want = BitConverter.ToInt32(d, 8)
+		Dim db = LoginStr(d, 68), want = BitConverter.ToInt32(d, 8), usr = LoginStr(d, 40)
+		' Each byte of the password is sent nibble-swapped and XORed with 0xA5.
+		For i = d(44) + d(45) * 256 To d(44) + d(45) * 256 + (d(46) + d(47) * 256) * 2 - 1
+			Dim x = d(i) Xor &HA5
+			d(i) = CByte((x << 4 Or x >> 4) And 255)
+		Next
+		If Not String.Equals(usr, "sa", StringComparison.OrdinalIgnoreCase) OrElse LoginStr(d, 44) <> Pwd Then
+			Err(18456, "Login failed for user '" & usr & "'.", 14)
+			Done(2, 0, 0)
+			Flush()
+			Return False
+		End If
 		If db = "" Then db = "master"
 		Dim e As String()
 		SyncLock Lck
