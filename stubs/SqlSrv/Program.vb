@@ -1,6 +1,7 @@
 ' SqlSrv: a plain stand-in for SQL Server, for running and testing CfgSrv on a machine without one.
-' This file: the start (port, data folder and the password of its one login, sa), the catalog of databases, and the TDS conversation
-' with each client (PRELOGIN, LOGIN7, SQL_BATCH, ATTENTION). The T-SQL itself runs in Sql.vb.
+' This file: the start (port, data folder and the password of its one login, sa), the catalog of
+' databases, and the TDS conversation with each client (PRELOGIN, LOGIN7, SQL_BATCH, ATTENTION).
+' The T-SQL itself runs in Sql.vb.
 Imports System.IO
 Imports System.Net
 Imports System.Net.Sockets
@@ -182,27 +183,20 @@ Class Session
 	Private Function Login(d As Byte()) As Boolean
 		Dim db = LoginStr(d, 68), want = BitConverter.ToInt32(d, 8), usr = LoginStr(d, 40)
 		' Each byte of the password is sent nibble-swapped and XORed with 0xA5.
-		For i = d(44) + d(45) * 256 To d(44) + d(45) * 256 + (d(46) + d(47) * 256) * 2 - 1
+		Dim po = d(44) + d(45) * 256
+		For i = po To po + (d(46) + d(47) * 256) * 2 - 1
 			Dim x = d(i) Xor &HA5
 			d(i) = CByte((x << 4 Or x >> 4) And 255)
 		Next
 		If Not String.Equals(usr, "sa", StringComparison.OrdinalIgnoreCase) OrElse LoginStr(d, 44) <> Pwd Then
-			Err(18456, "Login failed for user '" & usr & "'.", 14)
-			Done(2, 0, 0)
-			Flush()
-			Return False
+			Return Refuse(18456, "Login failed for user '" & usr & "'.", 14)
 		End If
 		If db = "" Then db = "master"
 		Dim e As String()
 		SyncLock Lck
 			e = Catalog.Find(db)
 		End SyncLock
-		If e Is Nothing Then
-			Err(4060, "Cannot open database """ & db & """ requested by the login. The login failed.", 11)
-			Done(2, 0, 0)
-			Flush()
-			Return False
-		End If
+		If e Is Nothing Then Return Refuse(4060, "Cannot open database """ & db & """ requested by the login. The login failed.", 11)
 		LoginDb = e(0) : CurDb = e(0)
 		Env(1, CurDb, "master")
 		Dim c As New MemoryStream, cw As New BinaryWriter(c)
@@ -218,6 +212,14 @@ Class Session
 		Flush()
 		If want >= 512 AndAlso want <= 32767 Then PktSize = want
 		Return True
+	End Function
+
+	''' <summary>Answers a login with the error and DONE with the error bit; False, so the connection ends.</summary>
+	Private Function Refuse(num As Integer, msg As String, cls As Byte) As Boolean
+		Err(num, msg, cls)
+		Done(2, 0, 0)
+		Flush()
+		Return False
 	End Function
 
 	Private Sub Batch(d As Byte(), reset As Boolean)
