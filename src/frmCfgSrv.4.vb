@@ -30,7 +30,7 @@ Partial Friend Class frmCfgSrv
 		CllctnApp.Populate()
 		EnxApp = False
 		For Ctl = 0 To CllctnApp.Count - 1
-			If CllctnApp.Item(Ctl).name = NomPkg Then
+			If UCase(CllctnApp.Item(Ctl).name) = UCase(NomPkg) Then
 				ObjTrs = CllctnApp.Item(Ctl)
 				EnxApp = True
 			End If
@@ -76,7 +76,7 @@ Partial Friend Class frmCfgSrv
 		CllctnApp.Populate()
 		EnxApp = False
 		For Ctl = 0 To CllctnApp.Count() - 1
-			' The name match is case-insensitive here, unlike in DM_Tumb and CompTimeOut_Set.
+			' The name match is case-insensitive here and in CompTimeOut_Set, unlike in DM_Tumb.
 			If UCase(CllctnApp.Item(Ctl).name) = UCase(NomPkg) Then
 				ObjPkg = CllctnApp.Item(Ctl)
 				EnxApp = True

@@ -65,6 +65,18 @@ Public Class ComTests
     End Sub
 
     <Fact>
+    Public Sub J11_PaqueteConOtrasMayusculas_ConfiguraSusComponentes()
+        Fx.Ui(Sub()
+                  Dim F = Paso()
+                  File.WriteAllText(Environment.GetEnvironmentVariable("COMADMIN_CATALOG"), "<Catalog><Application Key='{1}' Name='DALRENIX DMADM' /></Catalog>")
+                  Assert.Equal({"Componentes registrados"}, Fx.Modal(Sub() F.cmdPro.PerformClick()))
+                  Dim Cmps = Ctl().Elements("Application").Single(Function(A) CStr(A.Attribute("Key")) = "{1}").Elements("Component")
+                  Assert.Equal(Adm.OrderBy(Function(N) N), Cmps.Where(Function(C) CStr(C.Attribute("ComponentTransactionTimeoutEnabled")) = "true").Select(Function(C) CStr(C.Attribute("Name"))).OrderBy(Function(N) N))
+                  F.Close()
+              End Sub)
+    End Sub
+
+    <Fact>
     Public Sub J11_DllQueNoEsta_MuestraErrorYSeQueda()
         Fx.Ui(Sub()
                   Dim F = Paso()
