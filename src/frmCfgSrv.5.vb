@@ -553,7 +553,7 @@ GO"
             CnBld.Password = txtPswBd.Text
             strCn = CnBld.ConnectionString
             'divide el query en partes cuando encuentre la palabra go (no hay palabra reservada GO en SQL)
-            Dim vcOpr() As String = Split(Qry, "GO")
+            Dim vcOpr() As String = System.Text.RegularExpressions.Regex.Split(Qry, "\bGO\b")
             For Each op In vcOpr
                 Dim op_Cmp = op
                 ' QryVrb is prepended to every batch because declarations in SQL Server last only

@@ -86,7 +86,7 @@ Public Class DbTests
                                     "<Catalog><Application Key='{1}' Name='Dalrenix DMADM' /><Application Key='{2}' Name='Dalrenix DMSMF' /></Catalog>")
                   Dim F = Paso("LATTICE9")
                   F.txtCia.Text = "01"
-                  F.txtNomCia.Text = "Uno"
+                  F.txtNomCia.Text = "GOMEZ"
                   F.txtSucIni.Text = "0001"
                   F.txtUsr.Text = "ADMIN"
                   F.txtMonRef.Text = "USD"
@@ -101,7 +101,7 @@ Public Class DbTests
                   Assert.True(File.Exists(Path.Combine(Rta, "LATTICE9_Dat.MDF")))
                   Assert.True(File.Exists(Path.Combine(Rta, "LATTICE9_Hst_Dat.MDF")))
                   Assert.Contains("LATTICE9_Hst", Dbs())
-                  Assert.Equal({"Uno"}, Fx.Sel("LATTICE9", "SELECT NomCia FROM GE_Cia WHERE Cia = '01'"))
+                  Assert.Equal({"GOMEZ"}, Fx.Sel("LATTICE9", "SELECT NomCia FROM GE_Cia WHERE Cia = '01'"))
                   Assert.Equal({"0001"}, Fx.Sel("LATTICE9", "SELECT Suc FROM GE_Suc"))
                   Assert.Equal({"USD"}, Fx.Sel("LATTICE9", "SELECT Vlr FROM GE_PrmSis WHERE Cam = 'MonRef'"))
                   Assert.Equal({"ADMIN"}, Fx.Sel("LATTICE9", "SELECT Usr FROM GE_Usr"))
