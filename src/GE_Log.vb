@@ -9,7 +9,7 @@ Module GE_Log
         ' True appends, so repeated calls on one day share one file.
         Dim FIfo As New StreamWriter(FIF, True)
         If InclStm Then
-            FIfo.WriteLine(String.Format("{0:dd/MM/yyyy hh:mm:ss}: {1}", Now, Msg))
+            FIfo.WriteLine(String.Format("{0:dd/MM/yyyy HH:mm:ss}: {1}", Now, Msg))
         Else
             FIfo.WriteLine(Msg)
         End If

@@ -143,6 +143,7 @@ Partial Friend Class frmCfgSrv
                 If VpiNomSrv <> String.Empty Then VpvReg.SetValue("NomSrvBd", VpiNomSrv)
                 If VpiUsrBd <> String.Empty Then VpvReg.SetValue("UsrBd", VpoEncript.Encrypt_Txt(VpiUsrBd))
                 If VpiPswBd <> String.Empty Then VpvReg.SetValue("PswBd", VpoEncript.Encrypt_Txt(VpiPswBd))
+                VpvReg.Close()
 
                 If optCreaBd.Checked = True Then
                     Me.Cursor = Cursors.WaitCursor

@@ -239,7 +239,7 @@ Partial Friend Class frmCfgSrv
 		
 		' The form is 120 twips wider than the right edge of the exit button.
 		Me.Width = VB6.TwipsToPixelsX(VB6.PixelsToTwipsX(Me.cmdSal.Left) + VB6.PixelsToTwipsX(Me.cmdSal.Width) + 120)
-		Me.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(Me.cmdSal.Top) + VB6.PixelsToTwipsY(Me.cmdSal.Height) + Me.lblSt.Height + 900)
+		Me.Height = VB6.TwipsToPixelsY(VB6.PixelsToTwipsY(Me.cmdSal.Top) + VB6.PixelsToTwipsY(Me.cmdSal.Height) + VB6.PixelsToTwipsY(Me.lblSt.Height) + 900)
 		' An argument "VrsSis=1.8" sets the system version to "1.8".
 		If Mid(Command(), 1, 7) = "VrsSis=" Then
 			vspVrsSis = Mid(Command(), 8)
@@ -399,6 +399,7 @@ Partial Friend Class frmCfgSrv
 		' Blank fields leave the existing registry value unchanged.
 		If strIPNtf <> String.Empty Then KeyReg.SetValue("SrvNtf", strIPNtf)
 		If strPuertoNtf <> String.Empty Then KeyReg.SetValue("PrtoNtf", strPuertoNtf)
+		KeyReg.Close()
 		
 		MsgBox("Valores Guardados", MsgBoxStyle.Information, NomAppPub)
 		Exit Sub
@@ -448,6 +449,7 @@ ErrHnd:
 		' User and password are stored encrypted, the other values as plain text.
 		If strUsrMtrPro <> String.Empty Then KeyReg.SetValue("UsrMtrPro", objCrypt.Encrypt_Txt(strUsrMtrPro))
 		If strPswUsrMtrPro <> String.Empty Then KeyReg.SetValue("PswUsrMtrPro", objCrypt.Encrypt_Txt(strPswUsrMtrPro))
+		KeyReg.Close()
 		
 		MsgBox("Valores Guardados", MsgBoxStyle.Information, NomAppPub)
 		Exit Sub

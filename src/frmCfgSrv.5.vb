@@ -131,7 +131,7 @@ Partial Friend Class frmCfgSrv
             Ierr = ex.Message
             MsgBox(Msg, vbCritical, NomAppPub)
         Finally
-            Cursor.Current = Cursors.Default
+            Cursor = Cursors.Default
         End Try
 
     End Sub
@@ -435,7 +435,9 @@ GO"
         ' absent; an existing one is kept as it is.
         BdExs = BD_Exs(vesSrv, $"{NomBd}_Hst")
         If Not BdExs Then
+            Ierr = ""
             BD_Cre(vesSrv, txtRtaBd.Text, NomBd & "_Hst", Ierr)
+            If Ierr <> "" Then Err.Raise(-2147221503, Ierr)
             Pro = "CreDB: Creando Base de datos historica"
         End If
 

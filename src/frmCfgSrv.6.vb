@@ -27,7 +27,7 @@ Partial Friend Class frmCfgSrv
             ' Opening HKLM for writing needs administrative rights. If Key does not exist, Rgs is
             ' Nothing and the next line throws, which ends up in Ierr.
             Dim Rgs As RegistryKey = Registry.LocalMachine.OpenSubKey(Key, True)
-            Rgs.CreateSubKey(SKey)
+            Rgs.CreateSubKey(SKey).Close()
             Rgs.Close()
         Catch x As Exception
             GE_Log.Log_Anx(x.Message & vbCrLf & x.StackTrace, "Err")
