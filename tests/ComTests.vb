@@ -31,6 +31,11 @@ Public Class ComTests
         Return XElement.Load(Environment.GetEnvironmentVariable("COMADMIN_CATALOG"))
     End Function
 
+    ''' <summary>Exactly the seven DMAdm components have the transaction timeout turned on.</summary>
+    Private Shared Sub AsertaTiempos(ByVal Cmps As IEnumerable(Of XElement))
+        Assert.Equal(Adm.OrderBy(Function(N) N), Cmps.Where(Function(C) CStr(C.Attribute("ComponentTransactionTimeoutEnabled")) = "true").Select(Function(C) CStr(C.Attribute("Name"))).OrderBy(Function(N) N))
+    End Sub
+
     Private Shared Function Paso() As frmCfgSrv
         File.Delete(Environment.GetEnvironmentVariable("COMADMIN_CATALOG"))
         Dll("GEDAD_DMAdm.Dll", Adm.Concat({"GEDAD_DMAdm.GEAD_DMOtro"}).ToArray())
@@ -56,7 +61,7 @@ Public Class ComTests
                   Assert.Equal({"Dalrenix DMADM", "Dalrenix DMSMF", "Dalrenix VrfVrs"}, Apps.Keys.OrderBy(Function(N) N))
                   Assert.All(Apps.Values, Sub(A) Assert.Equal({"srvlattice", "clave", "false"}, {CStr(A.Attribute("Identity")), CStr(A.Attribute("Password")), CStr(A.Attribute("ApplicationAccessChecksEnabled"))}))
                   Dim Cmps = Apps("Dalrenix DMADM").Elements("Component")
-                  Assert.Equal(Adm.OrderBy(Function(N) N), Cmps.Where(Function(C) CStr(C.Attribute("ComponentTransactionTimeoutEnabled")) = "true").Select(Function(C) CStr(C.Attribute("Name"))).OrderBy(Function(N) N))
+                  AsertaTiempos(Cmps)
                   Assert.Equal(8, Cmps.Count)
                   Assert.Equal("GEDSM_DMSmf.GESM_DMGen", CStr(Apps("Dalrenix DMSMF").Element("Component").Attribute("Name")))
                   Assert.Equal("GE_VrfVrs.clsVrfVrs", CStr(Apps("Dalrenix VrfVrs").Element("Component").Attribute("Name")))
@@ -71,7 +76,7 @@ Public Class ComTests
                   File.WriteAllText(Environment.GetEnvironmentVariable("COMADMIN_CATALOG"), "<Catalog><Application Key='{1}' Name='DALRENIX DMADM' /></Catalog>")
                   Assert.Equal({"Componentes registrados"}, Fx.Modal(Sub() F.cmdPro.PerformClick()))
                   Dim Cmps = Ctl().Elements("Application").Single(Function(A) CStr(A.Attribute("Key")) = "{1}").Elements("Component")
-                  Assert.Equal(Adm.OrderBy(Function(N) N), Cmps.Where(Function(C) CStr(C.Attribute("ComponentTransactionTimeoutEnabled")) = "true").Select(Function(C) CStr(C.Attribute("Name"))).OrderBy(Function(N) N))
+                  AsertaTiempos(Cmps)
                   F.Close()
               End Sub)
     End Sub
