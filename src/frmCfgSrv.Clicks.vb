@@ -1,11 +1,8 @@
 #Region "Imports"
 Imports System.IO
 Imports Microsoft.Win32
-Imports Microsoft.SqlServer
 Imports Microsoft.SqlServer.Management.Common
 Imports Microsoft.SqlServer.Management.Smo
-Imports System.Management
-
 Imports GE_Encryt
 #End Region
 

@@ -1,6 +1,5 @@
 Imports System.Net.NetworkInformation
 Imports Microsoft.Win32
-Imports System.Management
 Imports System.Security.Principal
 Partial Friend Class frmCfgSrv
     Inherits System.Windows.Forms.Form

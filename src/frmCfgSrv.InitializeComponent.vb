@@ -1,15 +1,3 @@
-#Region " Importaciones "
-
-Imports System.Data.SqlClient
-Imports System.Management
-Imports System.Runtime.InteropServices
-Imports System.Security.Permissions
-Imports System.Security.Principal
-Imports System.Threading
-Imports Microsoft.SqlServer.Management.Smo
-
-#End Region
-
 #Region "---* Interfaz *---"
 
 Partial Friend Class frmCfgSrv

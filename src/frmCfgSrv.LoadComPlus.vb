@@ -1,16 +1,8 @@
 Option Strict Off
 Option Explicit On
 
-Imports System
-Imports System.Data.SqlClient
-Imports Microsoft.SqlServer.Management
-Imports Microsoft.SqlServer.Management.Smo.Wmi
-Imports Microsoft.SqlServer.Management.Common
 Imports Microsoft.VisualBasic.Compatibility
-Imports Microsoft.VisualBasic
 Imports Microsoft.Win32
-
-Imports System.Management
 
 Partial Friend Class frmCfgSrv
 	Inherits System.Windows.Forms.Form

@@ -1,10 +1,4 @@
-Imports Microsoft.SqlServer.Management
 Imports Microsoft.SqlServer.Management.Smo
-Imports Microsoft.SqlServer.Management.Common
-Imports Microsoft.VisualBasic.Compatibility
-Imports System.Management
-Imports GE_Encryt
-Imports GEN_Libreria
 
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Friend Class frmCfgSrv
