@@ -49,7 +49,7 @@ Public Class ComTests
     End Function
 
     <Fact>
-    Public Sub J11_RegistraLosTresPaquetes()
+    Public Sub RegistraLosTresPaquetes()
         Fx.Ui(Sub()
                   Dim F = Paso()
                   F.cmdUsrAct.PerformClick()
@@ -70,7 +70,7 @@ Public Class ComTests
     End Sub
 
     <Fact>
-    Public Sub J11_PaqueteConOtrasMayusculas_ConfiguraSusComponentes()
+    Public Sub PaqueteConOtrasMayusculas_ConfiguraSusComponentes()
         Fx.Ui(Sub()
                   Dim F = Paso()
                   File.WriteAllText(Environment.GetEnvironmentVariable("COMADMIN_CATALOG"), "<Catalog><Application Key='{1}' Name='DALRENIX DMADM' /></Catalog>")
@@ -82,7 +82,7 @@ Public Class ComTests
     End Sub
 
     <Fact>
-    Public Sub J11_DllQueNoEsta_MuestraErrorYSeQueda()
+    Public Sub DllQueNoEsta_MuestraErrorYSeQueda()
         Fx.Ui(Sub()
                   Dim F = Paso()
                   File.Delete(Path.Combine(Fx.Dir, "GE_VrfVrs.dll"))

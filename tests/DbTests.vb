@@ -36,9 +36,9 @@ Public Class DbTests
     End Function
 
     <Fact>
-    Public Sub J8_Conectar_BaseNueva_CarpetaYCancelar()
+    Public Sub Conectar_BaseNueva_CarpetaYCancelar()
         Fx.Ui(Sub()
-                  Dim F = Paso("J8NUEVA")
+                  Dim F = Paso("NUEVA")
                   Assert.Empty(Conecta(F))
                   Assert.True(F.optCreaBd.Checked)
                   Assert.False(F.optActBd.Enabled)
@@ -54,9 +54,9 @@ Public Class DbTests
     End Sub
 
     <Fact>
-    Public Sub J8_Conectar_ClaveErronea_MuestraError()
+    Public Sub Conectar_ClaveErronea_MuestraError()
         Fx.Ui(Sub()
-                  Dim F = Paso("J8NUEVA")
+                  Dim F = Paso("NUEVA")
                   F.txtPswBd.Text = "mala"
                   Assert.Contains("Login failed for user 'sa'.", Assert.Single(Conecta(F)))
                   Assert.True(F.cmdCon.Enabled)
@@ -66,9 +66,9 @@ Public Class DbTests
     End Sub
 
     <Fact>
-    Public Sub J8_CrearBdSoporte_DosVeces()
+    Public Sub CrearBdSoporte_DosVeces()
         Fx.Ui(Sub()
-                  Dim F = Paso("J8NUEVA")
+                  Dim F = Paso("NUEVA")
                   Conecta(F)
                   Assert.Empty(Fx.Modal(Sub() F.cmdCreSopBD.PerformClick()))
                   Assert.Empty(Fx.Modal(Sub() F.cmdCreSopBD.PerformClick()))
@@ -80,7 +80,7 @@ Public Class DbTests
     End Sub
 
     <Fact>
-    Public Sub J9_Crear_BaseConValoresYClaveTemporal_LuegoPreguntaAntesDeBorrar()
+    Public Sub Crear_BaseConValoresYClaveTemporal_LuegoPreguntaAntesDeBorrar()
         Fx.Ui(Sub()
                   File.WriteAllText(Environment.GetEnvironmentVariable("COMADMIN_CATALOG"),
                                     "<Catalog><Application Key='{1}' Name='Dalrenix DMADM' /><Application Key='{2}' Name='Dalrenix DMSMF' /></Catalog>")
@@ -126,7 +126,7 @@ Public Class DbTests
     End Sub
 
     <Fact>
-    Public Sub J10_Actualizar_Base17()
+    Public Sub Actualizar_Base17()
         Fx.Ui(Sub()
                   Fx.Sel("master", "CREATE DATABASE [VIEJA17]")
                   Fx.Sel("VIEJA17", "CREATE TABLE [GE_Cia] ([Cia] [varchar] (2) NOT NULL)")
@@ -140,7 +140,7 @@ Public Class DbTests
     End Sub
 
     <Fact>
-    Public Sub J14_RegistrarClave_GuardaElArchivoYMuestraElError()
+    Public Sub RegistrarClave_GuardaElArchivoYMuestraElError()
         Fx.Ui(Sub()
                   Fx.Sel("master", "CREATE DATABASE [CLAVE]")
                   Fx.Sel("CLAVE", "CREATE TABLE [GE_DatReg] ([Bdat] [varchar] (128) NOT NULL, [DatReg] [varchar] (1000) NULL)")

@@ -14,7 +14,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub J1_Start_LlenaDelRegistryYSettings()
+    Public Sub Start_LlenaDelRegistryYSettings()
         Fx.Ui(Sub()
                   Dim Enc As New clsEncrypt
                   With Fx.Reg_Ini()
@@ -41,7 +41,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub J4_Navegacion()
+    Public Sub Navegacion()
         Fx.Ui(Sub()
                   Fx.Reg_Ini()
                   Dim F = Fx.Frm()
@@ -71,7 +71,7 @@ Public Class FormTests
     End Function
 
     <Fact>
-    Public Sub J3_AcercaDe()
+    Public Sub AcercaDe()
         Fx.Ui(Sub()
                   Fx.Reg_Ini().Close()
                   Dim F = Fx.Frm()
@@ -89,7 +89,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub J5_UsuarioAdministrador_SeGuardaEnSettings()
+    Public Sub UsuarioAdministrador_SeGuardaEnSettings()
         Fx.Ui(Sub()
                   Fx.Reg_Ini().Close()
                   Dim F = Fx.Frm()
@@ -107,7 +107,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub J6_ValoresDelSistema_PaisFijaMoneda()
+    Public Sub ValoresDelSistema_PaisFijaMoneda()
         Fx.Ui(Sub()
                   Fx.Reg_Ini().Close()
                   Dim F = Fx.Frm()
@@ -128,7 +128,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub J7_CompaniaYSucursal_LlenanMonitorDeProcesos()
+    Public Sub CompaniaYSucursal_LlenanMonitorDeProcesos()
         Fx.Ui(Sub()
                   Fx.Reg_Ini().Close()
                   Dim F = Fx.Frm()
@@ -148,7 +148,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub J12_MonitorDeProcesos_GuardaEnRegistryCifrado()
+    Public Sub MonitorDeProcesos_GuardaEnRegistryCifrado()
         Fx.Ui(Sub()
                   Fx.Reg_Ini().Close()
                   Dim F = Fx.Frm()
@@ -171,7 +171,7 @@ Public Class FormTests
     End Sub
 
     <Fact>
-    Public Sub J13_MonitorDeNotificaciones_GuardaEnRegistry()
+    Public Sub MonitorDeNotificaciones_GuardaEnRegistry()
         Fx.Ui(Sub()
                   Fx.Reg_Ini().Close()
                   Dim F = Fx.Frm()

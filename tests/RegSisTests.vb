@@ -23,7 +23,7 @@ Public Class RegSisTests
     End Function
 
     <Fact>
-    Public Sub J14_SolicitudDeRegistro_CifraMacYBaseDeDatos()
+    Public Sub SolicitudDeRegistro_CifraMacYBaseDeDatos()
         Fx.Ui(Sub()
                   Dim F = Local()
                   Dim Tarj = NetworkInterface.GetAllNetworkInterfaces().First(Function(N) N.GetPhysicalAddress().ToString().Trim("0"c) <> "")
@@ -39,7 +39,7 @@ Public Class RegSisTests
     End Sub
 
     <Fact>
-    Public Sub J14_SolicitudSinTarjeta_NoEscribeArchivo()
+    Public Sub SolicitudSinTarjeta_NoEscribeArchivo()
         Fx.Ui(Sub()
                   Dim F = Local()
                   F.cbsTarjs.Text = ""

@@ -11,7 +11,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub J2_VrsSis_RegistraYCopiaElCliente()
+    Public Sub VrsSis_RegistraYCopiaElCliente()
         Fx.Ui(Sub() Fx.Reg_Ini().Close())
         Dim Cln As String = Path.Combine(Fx.Dir, "Client", "program files", "Evrelix", "Lattice Pro Client")
         Dim Fix As String = Path.Combine(Fx.Dir, "Client", "Fix")
