@@ -10,7 +10,7 @@ Partial Friend Class frmCfgSrv
     Inherits System.Windows.Forms.Form
 
     Public WithEvents cmdAbt As System.Windows.Forms.Button
-    Public WithEvents Button1 As System.Windows.Forms.Button
+    Public WithEvents cmdVlrReg As System.Windows.Forms.Button
     Public WithEvents cmdUsrAct As System.Windows.Forms.Button
 
 #Region "Pestañas"

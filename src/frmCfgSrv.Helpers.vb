@@ -122,7 +122,7 @@ Partial Friend Class frmCfgSrv
         Tarjs_Crg()
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub CmdVlrReg_Click(sender As Object, e As EventArgs) Handles cmdVlrReg.Click
         VlrReg_Cre()
     End Sub
 

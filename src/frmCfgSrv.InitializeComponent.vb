@@ -53,7 +53,7 @@ Partial Friend Class frmCfgSrv
         Me._lblPsw_0 = New System.Windows.Forms.Label()
         Me.lblUsrMtrPro = New System.Windows.Forms.Label()
         Me.fraCfgSrv = New System.Windows.Forms.GroupBox()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.cmdVlrReg = New System.Windows.Forms.Button()
         Me.cmdAbt = New System.Windows.Forms.Button()
         Me.cmdVlrIni = New System.Windows.Forms.Button()
         Me.cmdCiaSuc = New System.Windows.Forms.Button()
@@ -701,7 +701,7 @@ Partial Friend Class frmCfgSrv
         'fraCfgSrv
         '
         Me.fraCfgSrv.BackColor = System.Drawing.SystemColors.Control
-        Me.fraCfgSrv.Controls.Add(Me.Button1)
+        Me.fraCfgSrv.Controls.Add(Me.cmdVlrReg)
         Me.fraCfgSrv.Controls.Add(Me.cmdAbt)
         Me.fraCfgSrv.Controls.Add(Me.cmdVlrIni)
         Me.fraCfgSrv.Controls.Add(Me.cmdCiaSuc)
@@ -721,21 +721,21 @@ Partial Friend Class frmCfgSrv
         Me.fraCfgSrv.TabStop = False
         Me.fraCfgSrv.Text = "Configuración del servidor"
         '
-        'Button1
+        'cmdVlrReg
         '
-        Me.Button1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Button1.BackColor = System.Drawing.SystemColors.Control
-        Me.Button1.Cursor = System.Windows.Forms.Cursors.Default
-        Me.Button1.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.Button1.Location = New System.Drawing.Point(14, 167)
-        Me.Button1.Name = "Button1"
-        Me.Button1.RightToLeft = System.Windows.Forms.RightToLeft.No
-        Me.Button1.Size = New System.Drawing.Size(72, 29)
-        Me.Button1.TabIndex = 10
-        Me.Button1.Text = "&Acerca de"
-        Me.Button1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.Button1.UseVisualStyleBackColor = False
-        Me.Button1.Visible = False
+        Me.cmdVlrReg.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.cmdVlrReg.BackColor = System.Drawing.SystemColors.Control
+        Me.cmdVlrReg.Cursor = System.Windows.Forms.Cursors.Default
+        Me.cmdVlrReg.ForeColor = System.Drawing.SystemColors.ControlText
+        Me.cmdVlrReg.Location = New System.Drawing.Point(14, 167)
+        Me.cmdVlrReg.Name = "cmdVlrReg"
+        Me.cmdVlrReg.RightToLeft = System.Windows.Forms.RightToLeft.No
+        Me.cmdVlrReg.Size = New System.Drawing.Size(72, 29)
+        Me.cmdVlrReg.TabIndex = 10
+        Me.cmdVlrReg.Text = "&Acerca de"
+        Me.cmdVlrReg.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.cmdVlrReg.UseVisualStyleBackColor = False
+        Me.cmdVlrReg.Visible = False
         '
         'cmdAbt
         '
