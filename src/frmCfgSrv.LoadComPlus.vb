@@ -278,7 +278,7 @@ Partial Friend Class frmCfgSrv
 	
 	Private Sub Tarjs_Crg()
 		Dim Ierr As String
-		Dim dia As ArrayList
+		Dim Ips As ArrayList
 		Dim t As Object
 		Dim tj As String
 		Ierr = ""
@@ -301,14 +301,14 @@ Partial Friend Class frmCfgSrv
 			Next 
 			lblRed.Text = "Tarjeta del servidor"
 		Else
-			dia = CfgSrvMain.GetIPs(Trim(srv), Ierr)
+			Ips = CfgSrvMain.GetIPs(Trim(srv), Ierr)
 			' On a lookup error the list is left empty.
 			If Ierr <> "" Then
 				MsgBox(Ierr, MsgBoxStyle.Critical, "Error")
 				Exit Sub
 			End If
-			For Each tj In dia
-				cbsTarjs.Items.Add(CType(tj, String))
+			For Each tj In Ips
+				cbsTarjs.Items.Add(tj)
 			Next 
 			lblRed.Text = "Ip del servidor"
 		End If

@@ -629,13 +629,13 @@ Err_SetDatIni:
         'Este procedimiento busca los valores iniciales que mostrará el programa
 
         Dim NomSrv As String
-        Dim UsrSis As String
+        Dim IpSrv As String
         Dim EncrpClv As New GE_Encryt.clsEncrypt
-        Dim DcrptClv As String
-        Dim PswSis, UsrBdCyf, PswBdCyf As String
+        Dim ErrIp As String
+        Dim UsrBdCyf, PswBdCyf As String
 
         NomSrv = Environment.MachineName
-        DcrptClv = ""
+        ErrIp = ""
         ' The version and the window title come from the registry only when no version is already
         ' set.
         If vspVrsSis = "" Then vspVrsSis = Trim(RegKey_Obt("VrsSis")) : Me.Text = "Versión Lattice: " & vspVrsSis
@@ -644,8 +644,8 @@ Err_SetDatIni:
         ' Ports 1003 and 1004 are the defaults when the values are absent.
         txtPrtoMtrPro.Text = RegKey_Obt("PrtoMtrPro", "1003")
         txtPrtoNtf.Text = RegKey_Obt("PrtoNtf", "1004")
-        UsrSis = GetIP(NomSrv, DcrptClv)
-        txtSrvNtf.Text = RegKey_Obt("SrvNtf", UsrSis)
+        IpSrv = GetIP(NomSrv, ErrIp)
+        txtSrvNtf.Text = RegKey_Obt("SrvNtf", IpSrv)
         txtSrvBd.Text = NomSrv
 
         'valores por defecto
@@ -668,37 +668,37 @@ Err_SetDatIni:
 
     End Sub
     ''' <summary>
-    ''' The same Max is passed to every call, and any error is shown while the following calls still
+    ''' The same Ierr is passed to every call, and any error is shown while the following calls still
     ''' run. The Evrelix and Lattice Pro keys are created before values are written under them.
     ''' </summary>
     Private Sub VlrReg_Cre()
-        Dim Max As Exception = Nothing
-        HLM_SKey_Cre("Software", "Evrelix", Max)
-        If Max IsNot Nothing Then Msg_Set(Max.Message)
-        HLM_SKey_Cre("Software\Evrelix", "Lattice Pro", Max)
-        If Max IsNot Nothing Then Msg_Set(Max.Message)
-        HLM_Key_SetVlr("Software\Evrelix\Lattice Pro", "CiaUsrMtrPro", "01", Max)
-        If Max IsNot Nothing Then Msg_Set(Max.Message)
-        HLM_Key_SetVlr("Software\Evrelix\Lattice Pro", "Des", "S", Max)
-        If Max IsNot Nothing Then Msg_Set(Max.Message)
-        HLM_Key_SetVlr("Software\Evrelix\Lattice Pro", "NomBd", "GE_JALRENIX_MAT001", Max)
-        If Max IsNot Nothing Then Msg_Set(Max.Message)
-        HLM_Key_SetVlr("Software\Evrelix\Lattice Pro", "NomSrvApl", "01", Max)
-        If Max IsNot Nothing Then Msg_Set(Max.Message)
-        HLM_Key_SetVlr("Software\Evrelix\Lattice Pro", "CiaUsrMtrPro", "01", Max)
-        If Max IsNot Nothing Then Msg_Set(Max.Message)
-        HLM_Key_SetVlr("Software\Evrelix\Lattice Pro", "CiaUsrMtrPro", "01", Max)
-        If Max IsNot Nothing Then Msg_Set(Max.Message)
-        HLM_Key_SetVlr("Software\Evrelix\Lattice Pro", "CiaUsrMtrPro", "01", Max)
-        If Max IsNot Nothing Then Msg_Set(Max.Message)
-        HLM_Key_SetVlr("Software\Evrelix\Lattice Pro", "CiaUsrMtrPro", "01", Max)
-        If Max IsNot Nothing Then Msg_Set(Max.Message)
-        HLM_Key_SetVlr("Software\Evrelix\Lattice Pro", "CiaUsrMtrPro", "01", Max)
-        If Max IsNot Nothing Then Msg_Set(Max.Message)
-        HLM_Key_SetVlr("Software\Evrelix\Lattice Pro", "CiaUsrMtrPro", "01", Max)
-        If Max IsNot Nothing Then Msg_Set(Max.Message)
-        HLM_Key_SetVlr("Software\Evrelix\Lattice Pro", "CiaUsrMtrPro", "01", Max)
-        If Max IsNot Nothing Then Msg_Set(Max.Message)
+        Dim Ierr As Exception = Nothing
+        HLM_SKey_Cre("Software", "Evrelix", Ierr)
+        If Ierr IsNot Nothing Then Msg_Set(Ierr.Message)
+        HLM_SKey_Cre("Software\Evrelix", "Lattice Pro", Ierr)
+        If Ierr IsNot Nothing Then Msg_Set(Ierr.Message)
+        HLM_Key_SetVlr("Software\Evrelix\Lattice Pro", "CiaUsrMtrPro", "01", Ierr)
+        If Ierr IsNot Nothing Then Msg_Set(Ierr.Message)
+        HLM_Key_SetVlr("Software\Evrelix\Lattice Pro", "Des", "S", Ierr)
+        If Ierr IsNot Nothing Then Msg_Set(Ierr.Message)
+        HLM_Key_SetVlr("Software\Evrelix\Lattice Pro", "NomBd", "GE_JALRENIX_MAT001", Ierr)
+        If Ierr IsNot Nothing Then Msg_Set(Ierr.Message)
+        HLM_Key_SetVlr("Software\Evrelix\Lattice Pro", "NomSrvApl", "01", Ierr)
+        If Ierr IsNot Nothing Then Msg_Set(Ierr.Message)
+        HLM_Key_SetVlr("Software\Evrelix\Lattice Pro", "CiaUsrMtrPro", "01", Ierr)
+        If Ierr IsNot Nothing Then Msg_Set(Ierr.Message)
+        HLM_Key_SetVlr("Software\Evrelix\Lattice Pro", "CiaUsrMtrPro", "01", Ierr)
+        If Ierr IsNot Nothing Then Msg_Set(Ierr.Message)
+        HLM_Key_SetVlr("Software\Evrelix\Lattice Pro", "CiaUsrMtrPro", "01", Ierr)
+        If Ierr IsNot Nothing Then Msg_Set(Ierr.Message)
+        HLM_Key_SetVlr("Software\Evrelix\Lattice Pro", "CiaUsrMtrPro", "01", Ierr)
+        If Ierr IsNot Nothing Then Msg_Set(Ierr.Message)
+        HLM_Key_SetVlr("Software\Evrelix\Lattice Pro", "CiaUsrMtrPro", "01", Ierr)
+        If Ierr IsNot Nothing Then Msg_Set(Ierr.Message)
+        HLM_Key_SetVlr("Software\Evrelix\Lattice Pro", "CiaUsrMtrPro", "01", Ierr)
+        If Ierr IsNot Nothing Then Msg_Set(Ierr.Message)
+        HLM_Key_SetVlr("Software\Evrelix\Lattice Pro", "CiaUsrMtrPro", "01", Ierr)
+        If Ierr IsNot Nothing Then Msg_Set(Ierr.Message)
     End Sub
 
 End Class
