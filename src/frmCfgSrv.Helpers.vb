@@ -42,7 +42,6 @@ Partial Friend Class frmCfgSrv
         Ierr = Nothing
         Try
             Dim Rgs As RegistryKey = Registry.LocalMachine.OpenSubKey(Key, True)
-            ' A String argument is stored as a plain string (REG_SZ) value.
             Rgs.SetValue(NomVlr, Vlr)
             Rgs.Close()
         Catch x As Exception
@@ -61,7 +60,6 @@ Partial Friend Class frmCfgSrv
 
         Dim Ret As String = Trim(Txt)
         Ret = Replace(Ret, "?Cia", txtCia.Text)
-        ' IIf yields the number 1 or 0, which is turned into the text "1" or "0" for Replace.
         Ret = Replace(Ret, "?IndCltNum", IIf(chkIndCltNum.Checked, 1, 0))
         Ret = Replace(Ret, "?IndPrdNum", IIf(chkIndPrdNum.Checked, 1, 0))
         Ret = Replace(Ret, "?IndPvdNum", IIf(chkIndPvdNum.Checked, 1, 0))
