@@ -289,23 +289,18 @@ ALTER DATABASE [{NomBdIdn}] SET SINGLE_USER WITH ROLLBACK IMMEDIATE
 DROP DATABASE [{NomBdIdn}] 
 GO"
 
-                Scrpt_Exe(vesSrv, NomBd, QryDrpBD)
-            Catch ex As Exception
-                Throw ex
-
-            End Try
+            Scrpt_Exe(vesSrv, NomBd, QryDrpBD)
 
         End If
 
         Msg_Set($"Creando base de datos {NomBd}...")
-        Pro = "CreDB: " & $"Creando base de datos {NomBd}..."
+        Pro = $"CreDB: Creando base de datos {NomBd}..."
         BD_Cre(vesSrv, txtRtaBd.Text, NomBd, Ierr)
         ' BD_Cre reports failure through Ierr; a nonempty value aborts before any script runs.
-        If Ierr <> "" Then Err.Raise(-2147221503, Ierr)
+        If Ierr <> "" Then Err.Raise(vbObjectError + 1, Ierr)
 
         'Script de creación de la BD
         Msg_Set("Preparando " & DirArc & NomScrpBd & "...")
-        pthScr = DirArc & "Sql.Zip"
         'Ejecuta los script de la base de datos de cada release
         NomScrpBd = "BD" & VrsSql & ".sql"
         Msg_Set("Leyendo " & DirArc & NomScrpBd & "...")
@@ -437,7 +432,7 @@ GO"
         If Not BdExs Then
             Ierr = ""
             BD_Cre(vesSrv, txtRtaBd.Text, NomBd & "_Hst", Ierr)
-            If Ierr <> "" Then Err.Raise(-2147221503, Ierr)
+            If Ierr <> "" Then Err.Raise(vbObjectError + 1, Ierr)
             Pro = "CreDB: Creando Base de datos historica"
         End If
 
@@ -474,7 +469,7 @@ GO"
         If Not BD_Exs(vesSrv, "GesEmp_Sop") Then
             Msg_Set("Creando base de datos de soporte")
             BD_Cre(vesSrv, txtRtaBd.Text, NomBD, Ierr)
-            If Ierr <> "" Then Err.Raise(-2147221503, Ierr)
+            If Ierr <> "" Then Err.Raise(vbObjectError + 1, Ierr)
 
             'crea las tablas
             Try
