@@ -15,7 +15,5 @@ Module GE_Log
         End If
         ' Close the stream and the file.
         FIfo.Close()
-        FIfo.Dispose()
-        FIfo = Nothing
     End Sub
 End Module

@@ -191,19 +191,17 @@ Partial Friend Class frmCfgSrv
     ''' </summary>
     Private Sub BD_Cre(ByRef Srv As Server, ByVal Rta As String, ByVal NomBD As String, ByRef Ierr As String)
 
-        Dim VpvRtaPpa As String, VpvDatFil As String, VpvLogFil As String
+        Dim VpvDatFil As String
         Dim VpvDatabase As Database, VpvDatFileLoc As DataFile, VpvFileGroup As FileGroup
 
-        VpvRtaPpa = Rta
         ' For NomBD "LATTICE" and Rta "C:\Data" the data file becomes "C:\Data\LATTICE_Dat.MDF",
         ' grows by 10 percent, and is the logical file named LATTICE.
         VpvDatFil = String.Format("{0}_Dat.MDF", NomBD)
-        VpvLogFil = String.Format("{0}_Log.LDF", NomBD)
 
         Try
             VpvDatabase = New Database(Srv, NomBD)
 
-            VpvDatFil = IO.Path.Combine(VpvRtaPpa, VpvDatFil)
+            VpvDatFil = IO.Path.Combine(Rta, VpvDatFil)
 
             VpvFileGroup = New FileGroup(VpvDatabase, "PRIMARY")
 
@@ -217,8 +215,6 @@ Partial Friend Class frmCfgSrv
             VpvFileGroup.Files.Add(VpvDatFileLoc)
             VpvDatabase.FileGroups.Add(VpvFileGroup)
 
-            VpvLogFil = IO.Path.Combine(VpvRtaPpa, VpvLogFil)
-
             ' Simple recovery and a fixed case-insensitive Latin1 collation are set before Create,
             ' since both are part of the CREATE DATABASE statement.
             VpvDatabase.RecoveryModel = RecoveryModel.Simple
@@ -228,11 +224,10 @@ Partial Friend Class frmCfgSrv
         Catch ex As Exception
             Call Log_Anx(ex.Message + vbCrLf + ex.StackTrace, "Err", True)
 
-            Dim vpvErrI As String, VpvIerr As String
+            Dim vpvErrI As String
 
             If ex.InnerException Is Nothing Then vpvErrI = "" Else vpvErrI = ex.InnerException.Message
-            VpvIerr = String.Format("Error: {0}" & vbCrLf & "ErrI: {1}", ex.Message, vpvErrI)
-            Ierr = VpvIerr
+            Ierr = String.Format("Error: {0}" & vbCrLf & "ErrI: {1}", ex.Message, vpvErrI)
 
             Call Msg_Set(String.Format("Error: {0}{1} Error Interno: {2}", ex.Message, vbCrLf, vpvErrI))
         End Try
@@ -307,9 +302,8 @@ Partial Friend Class frmCfgSrv
 #End Region
 
     Private Sub CmdCon_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCon.Click
-        Dim VpvResp As String = "", VpoServerC As ServerConnection, VplNomBD As String
+        Dim VpoServerC As ServerConnection
         Dim VpiNomBD As String, VpiNomSrv As String, VpiUsrBd As String, VpiPswBd As String
-        Dim VpvErr As Integer = Err.Number
 
         On Error GoTo Errs
 

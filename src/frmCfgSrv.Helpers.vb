@@ -101,7 +101,7 @@ Partial Friend Class frmCfgSrv
         'Declare loop mechanism to iterate through the   
         'collection and add the description of each nic.  
         For Each Fc As NetworkInterface In Fcs
-            Ret.Add(String.Format("{0}", Fc.Description))
+            Ret.Add(Fc.Description)
         Next Fc
 
         Return Ret
@@ -148,7 +148,7 @@ Partial Friend Class frmCfgSrv
     End Sub
 
     Private Sub cmdUsrAct_Click(sender As Object, e As EventArgs) Handles cmdUsrAct.Click
-        Me.txtUsrComp.Text = WindowsIdentity.GetCurrent.Name.ToString()
+        Me.txtUsrComp.Text = WindowsIdentity.GetCurrent.Name
     End Sub
 
 End Class

@@ -125,14 +125,9 @@ Partial Friend Class frmCfgSrv
 		
 	End Sub
 	
-	Private Function EsActBd_Old() As Boolean
-		
-	End Function
-	
 	Private Function EsActBd() As Boolean
 		Dim Cls As String
 		Dim cmd As System.Data.SqlClient.SqlCommand
-		Dim vspVrsBd As String
 		
 		' If the query fails, the database version stays at 1.7 and is compared as such.
 		vesVrsBd = "1.7"
@@ -238,10 +233,7 @@ Partial Friend Class frmCfgSrv
 		End If
 		' Initial data is loaded only when a version was passed.
 		If vspVrsSis <> "" Then
-			
 			SetDatIni()
-		Else
-			
 		End If
 		
 		'Limita la entrada de caracteres
@@ -350,10 +342,7 @@ Partial Friend Class frmCfgSrv
 	End Function
 	
 	Private Function Loc_Obt() As String
-		Dim local As System.Globalization.CultureInfo = System.Threading.Thread.CurrentThread.CurrentCulture
-		Dim culture As String = local.Name
-		
-		Select Case culture
+		Select Case System.Threading.Thread.CurrentThread.CurrentCulture.Name
 			Case "es-GT" : Return "GMT"
 			Case "es-ES", "es-VE" : Return "VEN"
 			Case "es-PA" : Return "PAN"
@@ -369,14 +358,10 @@ Partial Friend Class frmCfgSrv
 	End Sub
 	
 	Private Sub MtrNtf(ByRef Ierr As String)
-		Dim RegSys As String
 		Dim strIPNtf As String
 		Dim strPuertoNtf As String
 		Dim KeyReg As RegistryKey
-		Dim StrErr As String
 		
-		
-		StrErr = ""
 		strIPNtf = ""
 		strPuertoNtf = ""
 		
@@ -396,15 +381,13 @@ Partial Friend Class frmCfgSrv
 		MsgBox("Valores Guardados", MsgBoxStyle.Information, NomAppPub)
 		Exit Sub
 ErrHnd: 
-		StrErr = Err.Description
 		' Errors are returned through Ierr and also shown to the user.
-		Ierr = StrErr
+		Ierr = Err.Description
 		MsgBox(Err.Description & vbCrLf & "[" & Err.Number & "]", MsgBoxStyle.Critical, "Error")
 		
 	End Sub
 	
 	Private Sub MtrPro(ByRef Ierr As String)
-		Dim RegSys As String
 		Dim objCrypt As GE_Encryt.clsEncrypt
 		Dim strCiaMtrPro As String
 		Dim strSucMtrPro As String
@@ -412,12 +395,9 @@ ErrHnd:
 		Dim strUsrMtrPro As String
 		Dim strPswUsrMtrPro As String
 		Dim KeyReg As RegistryKey
-		Dim StrErr As String
 		
 		objCrypt = New GE_Encryt.clsEncrypt
 		
-		
-		StrErr = ""
 		strCiaMtrPro = ""
 		strSucMtrPro = ""
 		strPuertoMtrPro = ""

@@ -55,7 +55,7 @@ Partial Friend Class frmCfgSrv
 
             If Not IO.File.Exists(NomDll) Then
 
-                Dim MsgDLL = String.Format("¿Dónde está el GEDAD_DMAdm.Dll?")
+                Dim MsgDLL = "¿Dónde está el GEDAD_DMAdm.Dll?"
                 Dim dlgFileDll As New OpenFileDialog
 
                 With dlgFileDll
@@ -147,13 +147,9 @@ Partial Friend Class frmCfgSrv
         '-----------------------------------------------------------------------------------------------------
 
         Dim RgK As RegistryKey
-        Dim Txt As String
 
         RgK = Registry.LocalMachine.OpenSubKey("Software\Evrelix\Lattice Pro\")
-        RegKey_Obt = ""
-        Txt = RgK.GetValue(ValueKey, VlrOms).ToString.Trim
-
-        Return Txt
+        Return RgK.GetValue(ValueKey, VlrOms).ToString.Trim
 
     End Function
 
@@ -193,7 +189,7 @@ Partial Friend Class frmCfgSrv
     Private Sub Scrpt_ActBD()
         'Actualiza la base de datos si no esta actualizada o se esta creando
 
-        Dim BdPra, DatBd, NomScrpAct, DssRchoAct, Qry As String
+        Dim BdPra, DatBd, NomScrpAct, Qry As String
         Dim Vrs As Short
         Dim SR As StreamReader
         Dim Dir As String
@@ -219,24 +215,21 @@ Partial Friend Class frmCfgSrv
         'crea la base de datos de acuerdo a la version
         'se usa al crear una base de datos nueva o al actualizar en alguna versión
 
-        Dim Vrb, Qry, esPdr As String
+        Dim Vrb, Qry As String
         Dim BdExs As Boolean
         Dim EsTabla As Boolean
         Dim QryApl As Boolean
 
-        Dim Dss, Sql, NomBd, QrySis As String
+        Dim Sql, NomBd, QrySis As String
         Dim NomScrpBd As String
         Dim Ierr As String
         Dim DirArc As String
         Dim Vrs As Short
         Dim SR As StreamReader
-        Dim Clv, Gnr As String
-        Dim pthScr As String
+        Dim Clv As String
         Dim nomDA As String
 
-        esPdr = ""
         Ierr = ""
-        Gnr = ""
         Clv = ""
         QrySis = ""
         DirArc = IO.Path.Combine(My.Application.Info.DirectoryPath, "Scripts")
@@ -271,16 +264,15 @@ Partial Friend Class frmCfgSrv
         BdExs = BD_Exs(vesSrv, NomBd)
 
         If BdExs Then
-            Try
-                'lo primero es confirmar el borrado de la base de datos
-                Dim SqlRst = $"Esto eliminará la base de datos '{NomBd}' definitivamente. ¿Desea continuar?"
-                Dim B = MsgBox(SqlRst, vbQuestion + vbYesNo, $"Eliminar Base de datos")
-                ' Answering No leaves the existing database untouched and creates nothing.
-                If B = vbNo Then Exit Sub
-                Msg_Set($"Tratando de hacer DROP de la base {NomBd}...")
+            'lo primero es confirmar el borrado de la base de datos
+            Dim SqlRst = $"Esto eliminará la base de datos '{NomBd}' definitivamente. ¿Desea continuar?"
+            Dim B = MsgBox(SqlRst, vbQuestion + vbYesNo, "Eliminar Base de datos")
+            ' Answering No leaves the existing database untouched and creates nothing.
+            If B = vbNo Then Exit Sub
+            Msg_Set($"Tratando de hacer DROP de la base {NomBd}...")
 
-                'Drop de la base de datos
-                Dim QryDrpBD = $"/* Delete Database Backup and Restore History from MSDB System Database */ 
+            'Drop de la base de datos
+            Dim QryDrpBD = $"/* Delete Database Backup and Restore History from MSDB System Database */ 
 EXEC msdb.dbo.sp_delete_database_backuphistory @database_name = N'{NomBdLit}'
 /* Query to Get Exclusive Access of SQL Server Database before Dropping the Database */
 USE [master]
@@ -419,7 +411,7 @@ GO"
                    $"{vbNewLine}(Bdat, DatReg)" &
                    $"{vbNewLine}VALUES " &
                    $"('{NomBdLit}', '{Replace(Clv, "'", "''")}')"
-            Pro = $"CreDB: " & "Ejecutando Script de clave temporal"
+            Pro = "CreDB: Ejecutando Script de clave temporal"
             Scrpt_Exe(vesSrv, NomBd, QrySis)
         Else
             MsgBox(Ierr, MsgBoxStyle.Critical)
@@ -535,10 +527,8 @@ GO"
     Private Sub Scrpt_Exe(ByVal Srv As Server, ByVal NomBd As String, Qry As String, Optional QryVrb As String = "")
         'Ejecuta el script desde la base de datos
 
-        Dim DatBd As String
         Dim strCn As String
 
-        DatBd = NomBd.Trim
         Try
             Cursor = Cursors.WaitCursor
             Dim CnBld As New SqlConnectionStringBuilder
